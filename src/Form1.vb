@@ -39,17 +39,19 @@ Public Class Form1
             My.Settings.browsinghistory = My.Settings.browsinghistory & "|NNYeOoO9OJY|"
         End If
         Dim Browser As New wbMyWebBrowser
+        blnAddingTab = True
         tbTabs.TabPages.Add(1, Nothing)
         tbTabs.SelectTab(tbTabs.TabCount - 1)
         Browser.Dock = DockStyle.Fill
         ' Every tab page must hold its browser as Controls(0); every handler reads the current
         ' browser that way.
         tbTabs.SelectedTab.Controls.Add(Browser)
+        blnAddingTab = False
         GeckoPreferences.User("browser.xul.error_pages.enabled") = True
         ' This value must match the URL navigated below and the EndsWith check in
         ' DocumentCompleted.
-        GeckoPreferences.User("capability.principal.myapp.id") = "file:///" & My.Application.Info.DirectoryPath & "/LoginManagerInitialize.html"
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Navigate("file:///" & My.Application.Info.DirectoryPath & "/LoginManagerInitialize.html")
+        GeckoPreferences.User("capability.principal.myapp.id") = New Uri(IO.Path.Combine(My.Application.Info.DirectoryPath, "LoginManagerInitialize.html")).AbsoluteUri
+        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Navigate(New Uri(IO.Path.Combine(My.Application.Info.DirectoryPath, "LoginManagerInitialize.html")).AbsoluteUri)
         txtSearch.Text = My.Settings.search
         If My.Settings.enablesearch = False Then
             ' With the designer layout, Go moves to 672 - 37 = 635, leaving 6 px before Add Tab,
