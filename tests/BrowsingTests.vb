@@ -1,0 +1,123 @@
+Public Class BrowsingTests
+    Inherits BrowserTest
+
+    <Fact>
+    Public Sub AddressBoxOpensPagesByEnterAndGoAndListsThemNewestFirst()
+        Dim home As String = Page("home", "Home"), one As String = Page("one", "One"), untitled As String = Page("untitled")
+        Dim window As Form1 = Start(home)
+
+        TypeAddress(one)
+        Assert.Equal("One - Waterwolf", window.Text)
+        Assert.Equal("One", window.tbTabs.SelectedTab.Text)
+        Assert.Equal(one, window.cmbURL.Text)
+
+        window.cmbURL.Text = untitled
+        window.btnGo.PerformClick()
+        WaitWhileBusy()
+        Assert.Equal("Waterwolf", window.Text)
+        Assert.Equal(untitled, window.tbTabs.SelectedTab.Text)
+        Assert.Equal(untitled, window.cmbURL.Text)
+        Assert.Equal({untitled, one, home}, window.cmbURL.Items.Cast(Of String))
+
+        TypeAddress(one)
+        Assert.Equal({one, untitled, home}, window.cmbURL.Items.Cast(Of String))
+
+        window.cmbURL.Text = ""
+        Assert.False(window.btnGo.Enabled)
+        TypeAddress("")
+        Assert.Equal(one, Browser.Url.AbsoluteUri)
+    End Sub
+
+    <Fact>
+    Public Sub BackAndForwardFollowTheTabsHistoryWithoutRecordingIt()
+        Dim home As String = Page("home", "Home"), one As String = Page("one", "One")
+        Dim window As Form1 = Start(home)
+        TypeAddress(one)
+        Dim recorded As Integer = window.strhistory.Count
+        Assert.True(window.btnBack.Enabled)
+        Assert.False(window.btnForward.Enabled)
+
+        window.btnBack.PerformClick()
+        WaitWhileBusy()
+        Assert.Equal(home, window.cmbURL.Text)
+        Assert.Equal("Home - Waterwolf", window.Text)
+        Assert.False(window.btnBack.Enabled)
+        Assert.True(window.btnForward.Enabled)
+
+        window.btnForward.PerformClick()
+        WaitWhileBusy()
+        Assert.Equal(one, window.cmbURL.Text)
+        Assert.True(window.btnBack.Enabled)
+        Assert.False(window.btnForward.Enabled)
+        Assert.Equal(recorded, window.strhistory.Count)
+    End Sub
+
+    <Fact>
+    Public Sub RefreshLoadsThePageAgainAndStopEndsALoad()
+        Dim home As String = Page("home", "Home"), one As String = Page("one", "One")
+        Dim window As Form1 = Start(home)
+        Dim recorded As Integer = window.strhistory.Count
+
+        Page("home", "Home changed")
+        window.btnRefresh.PerformClick()
+        Assert.True(window.btnStop.Enabled)
+        WaitWhileBusy()
+        Assert.Equal("Home changed - Waterwolf", window.Text)
+        Assert.Equal(recorded, window.strhistory.Count)
+        Assert.False(window.btnStop.Enabled)
+
+        window.cmbURL.Text = one
+        window.btnGo.PerformClick()
+        Assert.True(window.btnStop.Enabled)
+        Assert.True(window.PgsPageLoad.Visible)
+        window.btnStop.PerformClick()
+        Dim later As Date = Date.Now.AddMilliseconds(500)
+        WaitFor(Function() Date.Now > later)
+        Assert.Equal("Stopped", window.lblStatus.Text)
+        Assert.Equal(home, Browser.Url.AbsoluteUri)
+    End Sub
+
+    <Fact>
+    Public Sub TabsOpenCloseAndBringBackTheirPage()
+        Dim home As String = Page("home", "Home"), one As String = Page("one", "One")
+        Dim window As Form1 = Start(home)
+
+        window.btnAddTab.PerformClick()
+        WaitWhileBusy()
+        Assert.Equal(2, window.tbTabs.TabCount)
+        Assert.Equal(1, window.tbTabs.SelectedIndex)
+        Assert.Equal("New Tab - Waterwolf", window.Text)
+        Assert.Equal("", window.cmbURL.Text)
+        Assert.True(window.btnDeleteTab.Enabled)
+        Assert.True(window.mnuCloseTab.Enabled)
+        TypeAddress(one)
+
+        window.mnuNewTab.PerformClick()
+        WaitWhileBusy()
+        window.tbTabs.SelectedIndex = 0
+        Assert.Equal(home, window.cmbURL.Text)
+        Assert.Equal("Home - Waterwolf", window.Text)
+
+        window.btnDeleteTab.PerformClick()
+        Assert.Equal(2, window.tbTabs.TabCount)
+        Assert.Equal(one, window.cmbURL.Text)
+        Assert.Equal("One - Waterwolf", window.Text)
+
+        window.tbTabs.SelectedIndex = 1
+        window.mnuCloseTab.PerformClick()
+        Assert.Equal(1, window.tbTabs.TabCount)
+        Assert.Equal(one, window.cmbURL.Text)
+        Assert.False(window.btnDeleteTab.Enabled)
+        Assert.False(window.mnuCloseTab.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub StatusBarShowsDoneAndThePlaceholderFavicon()
+        Dim window As Form1 = Start(Page("home", "Home"))
+        Application.DoEvents()
+        Assert.Equal("Done", window.lblStatus.Text)
+        Assert.False(window.PgsPageLoad.Visible)
+        Assert.Null(window.lblSecurityState.Text)
+        Assert.Same(GetType(Form1).GetField("picNoFavicon", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(window), window.picFavicon.Image)
+    End Sub
+End Class
