@@ -324,7 +324,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub cmbURL_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbURL.TextChanged
+    Private Sub cmbURL_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbURL.TextChanged, cmbURL.SelectedIndexChanged
         If Len(cmbURL.Text) = 0 Then
             btnGo.Enabled = False
         Else

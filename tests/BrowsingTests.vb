@@ -21,6 +21,7 @@ Public Class BrowsingTests
 
         TypeAddress(one)
         Assert.Equal({one, untitled, home}, window.cmbURL.Items.Cast(Of String))
+        Assert.True(window.btnGo.Enabled)
 
         window.cmbURL.Text = ""
         Assert.False(window.btnGo.Enabled)
