@@ -32,7 +32,9 @@ Friend Module Harness
 
     ''' <summary>Sets the settings back to their defaults with the given home page, then opens the window and waits for that page.</summary>
     Friend Function Start(ByVal home As String, Optional ByVal savedHistory As String = "") As Form1
-        Settings.Reset()
+        For Each setting As Configuration.SettingsProperty In Settings.Properties
+            Settings(setting.Name) = ComponentModel.TypeDescriptor.GetConverter(setting.PropertyType).ConvertFromInvariantString(CStr(setting.DefaultValue))
+        Next
         Settings.homepage = home
         Settings.browsinghistory = savedHistory
         Window.Show()
@@ -59,8 +61,13 @@ Friend Module Harness
     Friend Sub TypeAddress(ByVal address As String)
         Window.cmbURL.Text = address
         Window.cmbURL.Focus()
-        Window.cmbURL.GetType.GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Window.cmbURL, {New KeyEventArgs(Keys.Enter)})
+        RaiseKeyUp(Window.cmbURL, Keys.Enter)
         WaitWhileBusy()
+    End Sub
+
+    ''' <summary>Raises a control's KeyUp event, as a key let go there does.</summary>
+    Friend Sub RaiseKeyUp(ByVal control As Control, ByVal key As Keys)
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {New KeyEventArgs(key)})
     End Sub
 End Module
 
@@ -70,5 +77,43 @@ Public MustInherit Class BrowserTest
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Window.Dispose()
+    End Sub
+End Class
+
+''' <summary>
+''' A proxy on 127.0.0.1, set as the system proxy, that answers every request with an empty page
+''' and records the address asked for, so that no test reaches the internet.
+''' </summary>
+Public Class Proxy
+    Implements IDisposable
+
+    Private ReadOnly listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+    Public ReadOnly Asked As New Concurrent.ConcurrentQueue(Of String)
+
+    Public Sub New()
+        listener.Start()
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & DirectCast(listener.LocalEndpoint, Net.IPEndPoint).Port)
+        Dim serving As New Threading.Thread(AddressOf Serve) With {.IsBackground = True}
+        serving.Start()
+    End Sub
+
+    Private Sub Serve()
+        Try
+            Do
+                Using client As Net.Sockets.TcpClient = listener.AcceptTcpClient(), stream As Net.Sockets.NetworkStream = client.GetStream()
+                    Dim reader As New IO.StreamReader(stream)
+                    Asked.Enqueue(reader.ReadLine().Split(" "c)(1))
+                    Do While reader.ReadLine() <> ""
+                    Loop
+                    Dim reply As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Type: text/html" & vbCrLf & vbCrLf & "<html><head><title>Answer</title></head></html>")
+                    stream.Write(reply, 0, reply.Length)
+                End Using
+            Loop
+        Catch ex As Net.Sockets.SocketException
+        End Try
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        listener.Stop()
     End Sub
 End Class
