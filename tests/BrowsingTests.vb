@@ -72,8 +72,7 @@ Public Class BrowsingTests
         Assert.True(window.btnStop.Enabled)
         Assert.True(window.PgsPageLoad.Visible)
         window.btnStop.PerformClick()
-        Dim later As Date = Date.Now.AddMilliseconds(500)
-        WaitFor(Function() Date.Now > later)
+        Pump(500)
         Assert.Equal("Stopped", window.lblStatus.Text)
         Assert.Equal(home, Browser.Url.AbsoluteUri)
     End Sub
@@ -99,6 +98,7 @@ Public Class BrowsingTests
         Assert.Equal(home, window.cmbURL.Text)
         Assert.Equal("Home - Waterwolf", window.Text)
 
+        Dim recorded As Integer = window.strhistory.Count
         window.btnDeleteTab.PerformClick()
         Assert.Equal(2, window.tbTabs.TabCount)
         Assert.Equal(one, window.cmbURL.Text)
@@ -110,6 +110,8 @@ Public Class BrowsingTests
         Assert.Equal(one, window.cmbURL.Text)
         Assert.False(window.btnDeleteTab.Enabled)
         Assert.False(window.mnuCloseTab.Enabled)
+        Pump(500)
+        Assert.Equal(recorded, window.strhistory.Count)
     End Sub
 
     <Fact>

@@ -52,6 +52,12 @@ Friend Module Harness
         Assert.True(condition(), "timed out")
     End Sub
 
+    ''' <summary>Pumps the message loop for a while, for what may still come.</summary>
+    Friend Sub Pump(ByVal milliseconds As Integer)
+        Dim later As Date = Date.Now.AddMilliseconds(milliseconds)
+        WaitFor(Function() Date.Now > later)
+    End Sub
+
     ''' <summary>Pumps the message loop until the selected browser has finished loading.</summary>
     Friend Sub WaitWhileBusy()
         WaitFor(Function() Not Browser.IsBusy)
