@@ -26,6 +26,9 @@ Public Class HistoryTests
     <Fact>
     Public Sub HistoryMenuListsTheNewestTenAndOpensOne()
         Dim window As Form1 = Start(Page("home", "Home"))
+        window.mnuHistory.ShowDropDown()
+        Assert.Equal({"Home"}, window.mnuHistory.DropDownItems.Cast(Of ToolStripItem).Skip(2).Select(Function(item) item.Text))
+        window.mnuHistory.HideDropDown()
         Dim pages As New List(Of String)
         For i As Integer = 1 To 12
             pages.Add(Page("page" & i, "Page " & i))
