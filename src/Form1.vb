@@ -162,6 +162,7 @@ Public Class Form1
     ''' End stops the process at once without raising FormClosing or FormClosed.
     ''' </summary>
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
+        Dispose()
         End
     End Sub
 

@@ -162,7 +162,8 @@ Namespace Skybound.Gecko
 
         ''' <summary>
         ''' Starts a load of target: entry is the session-history index that it shows, or -1 for a
-        ''' new page. Navigating is raised now; the rest comes once the document is in.
+        ''' new page. Navigating and StatusTextChanged are raised now; the rest comes once the
+        ''' document is in.
         ''' </summary>
         Private Sub Load(ByVal target As Uri, ByVal entry As Integer)
             [Stop]()
@@ -171,6 +172,7 @@ Namespace Skybound.Gecko
             RaiseEvent Navigating(Me, New GeckoNavigatingEventArgs)
             _IsBusy = True
             _StatusText = "Loading " & target.AbsoluteUri
+            RaiseEvent StatusTextChanged(Me, EventArgs.Empty)
             If target.Scheme = "about" Then
                 ui.Post(Sub() Finish(number, target, entry, Nothing, Nothing), Nothing)
                 Return

@@ -70,6 +70,7 @@ Public Class BrowsingTests
         window.cmbURL.Text = one
         window.btnGo.PerformClick()
         Assert.True(window.btnStop.Enabled)
+        Assert.Equal("Loading " & one, window.lblStatus.Text)
         Assert.True(window.PgsPageLoad.Visible)
         window.btnStop.PerformClick()
         Pump(500)
