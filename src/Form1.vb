@@ -159,11 +159,10 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' End stops the process at once without raising FormClosing or FormClosed.
+    ''' Closing the main window ends the program through FormClosed and the save of the settings.
     ''' </summary>
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
-        Dispose()
-        End
+        Close()
     End Sub
 
     Private Sub mnuNewTab_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNewTab.Click
@@ -212,6 +211,7 @@ Public Class Form1
                 tbTabs.SelectTab(tabindexnumber + 1)
             End If
             tbTabs.TabPages.Remove(currenttab)
+            currenttab.Dispose()
         End If
         If tbTabs.TabCount = 1 Then
             btnDeleteTab.Enabled = False
@@ -268,6 +268,7 @@ Public Class Form1
 
     Private Sub mnuReload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReload.Click
         pagerefresh()
+        blnRefreshingPage = True
     End Sub
     Private Sub enablestops()
         btnStop.Enabled = True
@@ -512,38 +513,42 @@ Public Class Form1
                         My.Settings.browsinghistory = Nothing
                     End If
                 End If
-                Form1.btnStop.Enabled = False
-                Form1.mnuStop.Enabled = False
-                Form1.PgsPageLoad.Visible = False
-                ' A blank tab with no session history counts as a new tab: the address stays empty
-                ' and keeps focus.
-                If DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" And DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).History.Count = 0 Then
-                    Form1.cmbURL.Text = Nothing
-                    Form1.cmbURL.Focus()
-                Else
-                    DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Focus()
-                    ' The address drop-down acts as a most-recent-first list. A new URL is
-                    ' inserted at the top, and an existing one is moved to the top instead of
-                    ' being duplicated. about:blank and about:config are never added.
-                    If Not Form1.cmbURL.Items().Contains(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri) Then
-                        If Not DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" And Not DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:config" Then
+                ' The stop button, progress bar and address box belong to the selected tab; a
+                ' page that completes in another tab leaves them alone.
+                If Me Is Form1.tbTabs.SelectedTab.Controls(0) Then
+                    Form1.btnStop.Enabled = False
+                    Form1.mnuStop.Enabled = False
+                    Form1.PgsPageLoad.Visible = False
+                    ' A blank tab with no session history counts as a new tab: the address stays empty
+                    ' and keeps focus.
+                    If DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" And DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).History.Count = 0 Then
+                        Form1.cmbURL.Text = Nothing
+                        Form1.cmbURL.Focus()
+                    Else
+                        DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Focus()
+                        ' The address drop-down acts as a most-recent-first list. A new URL is
+                        ' inserted at the top, and an existing one is moved to the top instead of
+                        ' being duplicated. about:blank and about:config are never added.
+                        If Not Form1.cmbURL.Items().Contains(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri) Then
+                            If Not DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" And Not DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:config" Then
+                                Form1.cmbURL.Items().Insert(0, DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri)
+                            End If
+                        Else
+                            Form1.cmbURL.Items().Remove(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri)
                             Form1.cmbURL.Items().Insert(0, DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri)
                         End If
-                    Else
-                        Form1.cmbURL.Items().Remove(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri)
-                        Form1.cmbURL.Items().Insert(0, DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri)
+                        Form1.cmbURL.Text = DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri
                     End If
-                    Form1.cmbURL.Text = DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri
                 End If
-                ' Nothing is recorded for about:blank, about:config, or when Back, Forward or the
-                ' Refresh button set a flag. The newest session-history entry of the selected tab
+                ' Nothing is recorded for about:blank, about:config, or when Back, Forward or
+                ' Refresh set a flag. The newest session-history entry of the tab that completed
                 ' supplies the title and URL, which are appended to the list and the setting in
                 ' the same order that Form1_Load parses. The settings are saved on each record.
-                If Not DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" And Not DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:config" And Not Form1.blnGoingBack And Not Form1.blnRefreshingPage And Not Form1.blnGoingForward Then
-                    Form1.strhistory.Add(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).History(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).History.Count - 1).Title)
-                    Form1.strhistory.Add(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).History(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).History.Count - 1).Url.AbsoluteUri)
-                    My.Settings.browsinghistory = My.Settings.browsinghistory & DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).History(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).History.Count - 1).Title & "|NNYeOoO9OJY|"
-                    My.Settings.browsinghistory = My.Settings.browsinghistory & DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).History(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).History.Count - 1).Url.AbsoluteUri & "|NNYeOoO9OJY|"
+                If Not Me.Url.AbsoluteUri = "about:blank" And Not Me.Url.AbsoluteUri = "about:config" And Not Form1.blnGoingBack And Not Form1.blnRefreshingPage And Not Form1.blnGoingForward Then
+                    Form1.strhistory.Add(Me.History(Me.History.Count - 1).Title)
+                    Form1.strhistory.Add(Me.History(Me.History.Count - 1).Url.AbsoluteUri)
+                    My.Settings.browsinghistory = My.Settings.browsinghistory & Me.History(Me.History.Count - 1).Title & "|NNYeOoO9OJY|"
+                    My.Settings.browsinghistory = My.Settings.browsinghistory & Me.History(Me.History.Count - 1).Url.AbsoluteUri & "|NNYeOoO9OJY|"
                     Form1.UpdateHistoryItems()
                     My.Settings.Save()
                 End If
@@ -557,17 +562,18 @@ Public Class Form1
 
         Private Sub wbMyWebBrowser_DocumentTitleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.DocumentTitleChanged
             ' With no document title, the tab caption falls back to the host, or to the full URI
-            ' when there is no host (for example about:blank).
-            If Len(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).DocumentTitle) = 0 Then
-                Form1.Text = "Waterwolf"
-                If Len(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.Host) = 0 Then
-                    DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Parent.Text = DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri
+            ' when there is no host (for example about:blank). The window title follows the
+            ' selected tab only.
+            If Len(Me.DocumentTitle) = 0 Then
+                If Me Is Form1.tbTabs.SelectedTab.Controls(0) Then Form1.Text = "Waterwolf"
+                If Len(Me.Url.Host) = 0 Then
+                    Me.Parent.Text = Me.Url.AbsoluteUri
                 Else
-                    DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Parent.Text = DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.Host
+                    Me.Parent.Text = Me.Url.Host
                 End If
             Else
-                Form1.Text = DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).documenttitle + " - Waterwolf"
-                DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Parent.Text = DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).DocumentTitle
+                If Me Is Form1.tbTabs.SelectedTab.Controls(0) Then Form1.Text = Me.documenttitle + " - Waterwolf"
+                Me.Parent.Text = Me.DocumentTitle
             End If
         End Sub
 
@@ -593,8 +599,9 @@ Public Class Form1
 
         Private Sub wbMyWebBrowser_ProgressChanged(ByVal sender As Object, ByVal e As GeckoProgressEventArgs) Handles MyBase.ProgressChanged
             ' Maximum is set before Value because WinForms throws when Value lies outside
-            ' Minimum..Maximum.
-            Form1.PgsPageLoad.Maximum = e.MaximumProgress
+            ' Minimum..Maximum. An unknown total (-1), or a count past the total, gives way to
+            ' the count.
+            Form1.PgsPageLoad.Maximum = Math.Max(e.MaximumProgress, e.CurrentProgress)
             Form1.PgsPageLoad.Value = e.CurrentProgress
         End Sub
 

@@ -162,8 +162,8 @@ Namespace Skybound.Gecko
 
         ''' <summary>
         ''' Starts a load of target: entry is the session-history index that it shows, or -1 for a
-        ''' new page. Navigating and StatusTextChanged are raised now; the rest comes once the
-        ''' document is in.
+        ''' new page. Navigating and StatusTextChanged are raised now, ProgressChanged as the document
+        ''' comes in (with -1 as maximum while its size is unknown), and the rest once it is in.
         ''' </summary>
         Private Sub Load(ByVal target As Uri, ByVal entry As Integer)
             [Stop]()
@@ -181,7 +181,7 @@ Namespace Skybound.Gecko
             AddHandler loader.DownloadProgressChanged,
                 Sub(sender, e)
                     If number = loadNumber Then
-                        RaiseEvent ProgressChanged(Me, New GeckoProgressEventArgs(CInt(e.BytesReceived), CInt(Math.Max(e.BytesReceived, e.TotalBytesToReceive))))
+                        RaiseEvent ProgressChanged(Me, New GeckoProgressEventArgs(CInt(e.BytesReceived), CInt(e.TotalBytesToReceive)))
                     End If
                 End Sub
             AddHandler loader.DownloadDataCompleted,

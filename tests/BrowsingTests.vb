@@ -113,6 +113,17 @@ Public Class BrowsingTests
         Assert.False(window.mnuCloseTab.Enabled)
         Pump(500)
         Assert.Equal(recorded, window.strhistory.Count)
+
+        ' A page that completes in a tab left for a new one is recorded, and captions only its own tab.
+        Dim two As String = Page("two", "Two")
+        window.cmbURL.Text = two
+        window.btnGo.PerformClick()
+        window.btnAddTab.PerformClick()
+        Dim first As GeckoWebBrowser = DirectCast(window.tbTabs.TabPages(0).Controls(0), GeckoWebBrowser)
+        WaitFor(Function() Not first.IsBusy AndAlso Not Browser.IsBusy)
+        Assert.Equal({"Two", two}, window.strhistory.Cast(Of String).Skip(recorded))
+        Assert.Equal("Two", window.tbTabs.TabPages(0).Text)
+        Assert.Equal("New Tab - Waterwolf", window.Text)
     End Sub
 
     <Fact>
@@ -123,5 +134,12 @@ Public Class BrowsingTests
         Assert.False(window.PgsPageLoad.Visible)
         Assert.Null(window.lblSecurityState.Text)
         Assert.Same(GetType(Form1).GetField("picNoFavicon", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(window), window.picFavicon.Image)
+
+        ' The engine gives -1 as maximum while the size is unknown, and may count past the maximum.
+        Dim progressChanged As EventHandler(Of GeckoProgressEventArgs) = GetType(GeckoWebBrowser).GetField("ProgressChangedEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Browser)
+        progressChanged(Browser, New GeckoProgressEventArgs(500, -1))
+        Assert.Equal(500, window.PgsPageLoad.Value)
+        progressChanged(Browser, New GeckoProgressEventArgs(900, 800))
+        Assert.Equal(900, window.PgsPageLoad.Value)
     End Sub
 End Class

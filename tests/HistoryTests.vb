@@ -75,11 +75,14 @@ Public Class HistoryTests
 
     <Fact>
     Public Sub ClearPrivateDataOnCloseEmptiesTheSavedHistory()
-        Start(Page("home", "Home"))
-        Settings.cleardataonclose = True
-        Window.Close()
-        GetType(ApplicationServices.WindowsFormsApplicationBase).GetMethod("OnShutdown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Web_Browser.My.MyProject.Application, Nothing)
-        Settings.Reload()
-        Assert.Equal("", Settings.browsinghistory & "")
+        For Each closing As Action In New Action() {Sub() Window.Close(), Sub() Window.mnuExit.PerformClick()}
+            Dim window As Form1 = Start(Page("home", "Home"))
+            Settings.cleardataonclose = True
+            closing()
+            Assert.True(window.IsDisposed)
+            GetType(ApplicationServices.WindowsFormsApplicationBase).GetMethod("OnShutdown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Web_Browser.My.MyProject.Application, Nothing)
+            Settings.Reload()
+            Assert.Equal("", Settings.browsinghistory & "")
+        Next
     End Sub
 End Class
