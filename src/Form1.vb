@@ -51,7 +51,7 @@ Public Class Form1
         ' This value must match the URL navigated below and the EndsWith check in
         ' DocumentCompleted.
         GeckoPreferences.User("capability.principal.myapp.id") = New Uri(IO.Path.Combine(My.Application.Info.DirectoryPath, "LoginManagerInitialize.html")).AbsoluteUri
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Navigate(New Uri(IO.Path.Combine(My.Application.Info.DirectoryPath, "LoginManagerInitialize.html")).AbsoluteUri)
+        DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Navigate(New Uri(IO.Path.Combine(My.Application.Info.DirectoryPath, "LoginManagerInitialize.html")).AbsoluteUri)
         txtSearch.Text = My.Settings.search
         If My.Settings.enablesearch = False Then
             ' With the designer layout, Go moves to 672 - 37 = 635, leaving 6 px before Add Tab,
@@ -67,7 +67,7 @@ Public Class Form1
         If Len(cmbURL.Text) = 0 Then
             'do nothing
         ElseIf (e.KeyCode = Keys.Enter) Then
-            DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Navigate(cmbURL.Text)
+            DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Navigate(cmbURL.Text)
             enablestops()
         End If
     End Sub
@@ -76,20 +76,20 @@ Public Class Form1
         If Len(cmbURL.Text) = 0 Then
             'do nothing
         Else
-            DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Navigate(cmbURL.Text)
+            DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Navigate(cmbURL.Text)
             enablestops()
         End If
     End Sub
 
     Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBack.Click
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).GoBack()
+        DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).GoBack()
         ' The next DocumentCompleted reads this flag so the page is not added to history again;
         ' that handler clears it.
         blnGoingBack = True
     End Sub
 
     Private Sub btnForward_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnForward.Click
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).GoForward()
+        DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).GoForward()
         blnGoingForward = True
     End Sub
 
@@ -98,7 +98,7 @@ Public Class Form1
         blnRefreshingPage = True
     End Sub
     Private Sub pagerefresh()
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Reload()
+        DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Reload()
         enablestops()
     End Sub
 
@@ -107,7 +107,7 @@ Public Class Form1
     End Sub
 
     Private Sub stopload()
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Stop()
+        DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Stop()
         lblStatus.Text = "Stopped"
     End Sub
 
@@ -119,20 +119,20 @@ Public Class Form1
         ' While newtab runs, the newly selected page has no browser yet, so Controls(0) would
         ' fail. newtab sets the title, favicon and buttons itself.
         If Not blnAddingTab = True Then
-            cmbURL.Text = DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri
+            cmbURL.Text = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri
             ' A blank tab with no history is treated as a new tab; about:blank with history and
             ' about:config show the bare application title.
-            If DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" And DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).History.Count = 0 Then
+            If DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" And DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).History.Count = 0 Then
                 Me.Text = "New Tab - Waterwolf"
                 cmbURL.Text = Nothing
-            ElseIf DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" Or DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:config" Then
+            ElseIf DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" Or DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri = "about:config" Then
                 Me.Text = "Waterwolf"
             Else
-                Me.Text = DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).DocumentTitle + " - Waterwolf"
+                Me.Text = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).DocumentTitle + " - Waterwolf"
             End If
-            btnBack.Enabled = DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).CanGoBack
-            btnForward.Enabled = DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).CanGoForward
-            If DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).IsBusy Then
+            btnBack.Enabled = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanGoBack
+            btnForward.Enabled = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanGoForward
+            If DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).IsBusy Then
                 enablestops()
                 PgsPageLoad.Visible = True
             Else
@@ -140,10 +140,10 @@ Public Class Form1
                 mnuStop.Enabled = False
                 PgsPageLoad.Visible = False
             End If
-            If Len(DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).StatusText) = 0 Then
+            If Len(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).StatusText) = 0 Then
                 lblStatus.Text = "Done"
             Else
-                lblStatus.Text = DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).StatusText
+                lblStatus.Text = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).StatusText
             End If
             CheckSecurity()
             picFavicon.Image = DirectCast(tbTabs.SelectedTab.Tag, Image)
@@ -180,8 +180,8 @@ Public Class Form1
         tbTabs.SelectTab(tbTabs.TabCount - 1)
         Browser.Dock = DockStyle.Fill
         tbTabs.SelectedTab.Controls.Add(Browser)
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Navigate("about:blank")
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Parent.Text = DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).DocumentTitle
+        DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Navigate("about:blank")
+        DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Parent.Text = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).DocumentTitle
         Me.Text = "New Tab - Waterwolf"
         picFavicon.Image = picNoFavicon
         btnBack.Enabled = False
@@ -196,7 +196,7 @@ Public Class Form1
     End Sub
     Private Sub closetab()
         If tbTabs.TabCount > 1 Then
-            DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Navigate("about:blank")
+            DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Navigate("about:blank")
             Dim currenttab As TabPage
             Dim tabindexnumber As Integer
             currenttab = tbTabs.SelectedTab
@@ -223,31 +223,31 @@ Public Class Form1
     End Sub
 
     Private Sub mnuPageSource_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPageSource.Click
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).ViewSource()
+        DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).ViewSource()
     End Sub
 
     Private Sub mnuPageProperties_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPageProperties.Click
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).ShowPageProperties()
+        DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).ShowPageProperties()
     End Sub
 
     Private Sub mnuUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUndo.Click
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Undo()
+        DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Undo()
     End Sub
 
     Private Sub mnuRedo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRedo.Click
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Redo()
+        DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Redo()
     End Sub
 
     Private Sub mnuCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCut.Click
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).CutSelection()
+        DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CutSelection()
     End Sub
 
     Private Sub mnuCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCopy.Click
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).CopySelection()
+        DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CopySelection()
     End Sub
 
     Private Sub mnuPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPaste.Click
-        DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Paste()
+        DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Paste()
     End Sub
 
     Private Sub mnuSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSelectAll.Click
@@ -258,7 +258,7 @@ Public Class Form1
         Else
             cmbURL.Focus()
             DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Focus()
-            DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).SelectAll()
+            DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).SelectAll()
         End If
     End Sub
 
@@ -303,17 +303,17 @@ Public Class Form1
                 If My.Settings.openinnewtab = True Then
                     newtab()
                 End If
-                DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Navigate("http://www.google.com/search?q=" & Uri.EscapeDataString(txtSearch.Text))
+                DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Navigate("http://www.google.com/search?q=" & Uri.EscapeDataString(txtSearch.Text))
             ElseIf My.Settings.search = "Yahoo" Then
                 If My.Settings.openinnewtab = True Then
                     newtab()
                 End If
-                DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Navigate("http://search.yahoo.com/search?p=" & Uri.EscapeDataString(txtSearch.Text))
+                DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Navigate("http://search.yahoo.com/search?p=" & Uri.EscapeDataString(txtSearch.Text))
             ElseIf My.Settings.search = "MSN" Then
                 If My.Settings.openinnewtab = True Then
                     newtab()
                 End If
-                DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Navigate("http://search.msn.com/results.aspx?q=" & Uri.EscapeDataString(txtSearch.Text))
+                DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Navigate("http://search.msn.com/results.aspx?q=" & Uri.EscapeDataString(txtSearch.Text))
             End If
             enablestops()
         End If
@@ -373,7 +373,7 @@ Public Class Form1
 
     Private Sub mnuHistory_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuHistory.DropDownItemClicked
         If Not Len(e.ClickedItem.Tag) = Nothing Then
-            DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Navigate(e.ClickedItem.Tag)
+            DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Navigate(e.ClickedItem.Tag)
         End If
     End Sub
 
@@ -407,11 +407,11 @@ Public Class Form1
     End Sub
 
     Private Sub mnuEdit_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEdit.DropDownOpening
-        mnuUndo.Enabled = DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).CanUndo
-        mnuRedo.Enabled = DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).CanRedo
-        mnuCut.Enabled = DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).CanCutSelection
-        mnuCopy.enabled = DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).CanCopySelection
-        mnuPaste.enabled = DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).CanPaste
+        mnuUndo.Enabled = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanUndo
+        mnuRedo.Enabled = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanRedo
+        mnuCut.Enabled = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanCutSelection
+        mnuCopy.enabled = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanCopySelection
+        mnuPaste.enabled = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanPaste
     End Sub
     ''' <summary>
     ''' Refreshes the history window's grid if it is open, and rebuilds the History menu while it is
@@ -432,16 +432,16 @@ Public Class Form1
     Private Sub CheckSecurity()
         ' The state is matched by its text, including two numeric forms. Every matched secure form
         ' shows the host, for example " example.org | Secure". Any other state clears the label.
-        If DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).SecurityState.ToString = "Insecure" Then
+        If DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).SecurityState.ToString = "Insecure" Then
             lblSecurityState.Text = Nothing
-        ElseIf DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).SecurityState.ToString = "Broken" Then
+        ElseIf DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).SecurityState.ToString = "Broken" Then
             lblSecurityState.Text = Nothing
-        ElseIf DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).SecurityState.ToString = "Secure" Then
-            lblSecurityState.Text = " " & DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.Host & " | Secure"
-        ElseIf DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).SecurityState.ToString = "262146" Then
-            lblSecurityState.Text = " " & DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.Host & " | Secure"
-        ElseIf DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).SecurityState.ToString = "1310722" Then
-            lblSecurityState.Text = " " & DirectCast(DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.Host & " | Secure"
+        ElseIf DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).SecurityState.ToString = "Secure" Then
+            lblSecurityState.Text = " " & DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.Host & " | Secure"
+        ElseIf DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).SecurityState.ToString = "262146" Then
+            lblSecurityState.Text = " " & DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.Host & " | Secure"
+        ElseIf DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).SecurityState.ToString = "1310722" Then
+            lblSecurityState.Text = " " & DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.Host & " | Secure"
         Else
             lblSecurityState.Text = Nothing
         End If
@@ -464,11 +464,11 @@ Public Class Form1
         ''' background tab re-read the visible tab.
         ''' </summary>
         Private Sub wbMyWebBrowser_CanGoBackChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.CanGoBackChanged
-            Form1.btnBack.Enabled = DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).CanGoBack
+            Form1.btnBack.Enabled = DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanGoBack
         End Sub
 
         Private Sub wbMyWebBrowser_CanGoForwardChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.CanGoForwardChanged
-            Form1.btnForward.Enabled = DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).CanGoForward
+            Form1.btnForward.Enabled = DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanGoForward
         End Sub
 
         ''' <summary>
@@ -478,13 +478,13 @@ Public Class Form1
         Private Sub wbMyWebBrowser_CreateWindow(ByVal sender As Object, ByVal e As GeckoCreateWindowEventArgs) Handles MyBase.CreateWindow
             If My.Settings.blockpopups = False Then
                 Form1.newtab()
-                e.WebBrowser = DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser)
+                e.WebBrowser = DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser)
             Else
                 If My.Settings.promptpopup = True Then
                     Dim BoxResult As MsgBoxResult = MsgBox("Waterwolf has blocked a pop-up, would you still like to open it?", MsgBoxStyle.YesNo, "Pop-up Blocked")
                     If BoxResult = MsgBoxResult.Yes Then
                         Form1.newtab()
-                        e.WebBrowser = DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser)
+                        e.WebBrowser = DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser)
                     End If
                 End If
             End If
@@ -496,10 +496,10 @@ Public Class Form1
         ''' </summary>
         Private Sub wbMyWebBrowser_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.DocumentCompleted
             If Form1.blnPasswordInitialized = False Then
-                If DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri.EndsWith("LoginManagerInitialize.html") Then
-                    DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).History.Purge(1)
+                If DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri.EndsWith("LoginManagerInitialize.html") Then
+                    DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).History.Purge(1)
                     Form1.blnPasswordInitialized = True
-                    DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Navigate(My.Settings.homepage)
+                    DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Navigate(My.Settings.homepage)
                     Form1.enablestops()
                     Form1.PgsPageLoad.Visible = True
                 End If
@@ -521,23 +521,23 @@ Public Class Form1
                     Form1.PgsPageLoad.Visible = False
                     ' A blank tab with no session history counts as a new tab: the address stays empty
                     ' and keeps focus.
-                    If DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" And DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).History.Count = 0 Then
+                    If DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" And DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).History.Count = 0 Then
                         Form1.cmbURL.Text = Nothing
                         Form1.cmbURL.Focus()
                     Else
-                        DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Focus()
+                        DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Focus()
                         ' The address drop-down acts as a most-recent-first list. A new URL is
                         ' inserted at the top, and an existing one is moved to the top instead of
                         ' being duplicated. about:blank and about:config are never added.
-                        If Not Form1.cmbURL.Items().Contains(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri) Then
-                            If Not DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" And Not DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:config" Then
-                                Form1.cmbURL.Items().Insert(0, DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri)
+                        If Not Form1.cmbURL.Items().Contains(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri) Then
+                            If Not DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" And Not DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri = "about:config" Then
+                                Form1.cmbURL.Items().Insert(0, DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri)
                             End If
                         Else
-                            Form1.cmbURL.Items().Remove(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri)
-                            Form1.cmbURL.Items().Insert(0, DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri)
+                            Form1.cmbURL.Items().Remove(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri)
+                            Form1.cmbURL.Items().Insert(0, DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri)
                         End If
-                        Form1.cmbURL.Text = DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri
+                        Form1.cmbURL.Text = DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri
                     End If
                 End If
                 ' Nothing is recorded for about:blank, about:config, or when Back, Forward or
@@ -580,12 +580,12 @@ Public Class Form1
         Private Sub wbMyWebBrowser_Navigated(ByVal sender As Object, ByVal e As GeckoNavigatedEventArgs) Handles MyBase.Navigated
             ' The address bar is not updated while the initialisation page loads, and not for a
             ' fresh blank tab.
-            If Form1.blnPasswordInitialized = True And Not (DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" And DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).History.Count = 0) Then
-                Form1.cmbURL.Text = DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.AbsoluteUri
+            If Form1.blnPasswordInitialized = True And Not (DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri = "about:blank" And DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).History.Count = 0) Then
+                Form1.cmbURL.Text = DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.AbsoluteUri
             End If
             Form1.CheckSecurity()
-            If DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.HostNameType = UriHostNameType.Dns Then
-                Form1.picFavicon.ImageLocation = "http://" & DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).Url.Host & "/favicon.ico"
+            If DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.HostNameType = UriHostNameType.Dns Then
+                Form1.picFavicon.ImageLocation = "http://" & DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).Url.Host & "/favicon.ico"
             End If
         End Sub
 
@@ -611,10 +611,10 @@ Public Class Form1
 
         Private Sub wbMyWebBrowser_StatusTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.StatusTextChanged
             ' An empty status text is shown as "Done".
-            If Len(DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).StatusText) = 0 Then
+            If Len(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).StatusText) = 0 Then
                 Form1.lblStatus.Text = "Done"
             Else
-                Form1.lblStatus.Text = DirectCast(DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser), GeckoWebBrowser).StatusText
+                Form1.lblStatus.Text = DirectCast(Form1.tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).StatusText
             End If
         End Sub
     End Class

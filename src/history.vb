@@ -42,7 +42,7 @@ Public Class history
         If dtagrdHistory.SelectedRows.Count = 1 Then
             ' Cells(1) is the URL. The first control of the selected tab is taken to be the
             ' browser.
-            CType(CType(Form1.tbTabs, TabControl).SelectedTab.Controls(0), Skybound.Gecko.GeckoWebBrowser).Navigate(dtagrdHistory.SelectedRows(0).Cells(1).Value)
+            CType(Form1.tbTabs.SelectedTab.Controls(0), Skybound.Gecko.GeckoWebBrowser).Navigate(dtagrdHistory.SelectedRows(0).Cells(1).Value)
             Form1.Focus()
         End If
     End Sub
