@@ -56,7 +56,7 @@ Public Class Form1
         If My.Settings.enablesearch = False Then
             ' With the designer layout, Go moves to 672 - 37 = 635, leaving 6 px before Add Tab,
             ' and the address box grows by the search box width plus a 6 px gap (265 + 118 = 383).
-            btnGo.Location = New Point(btnAddTab.Location.X - 37, btnGo.Location.y)
+            btnGo.Location = New Point(btnAddTab.Location.X - 37, btnGo.Location.Y)
             cmbURL.Size = New Size(cmbURL.Size.Width + 112 + 6, cmbURL.Height)
             txtSearch.Visible = False
         End If
@@ -410,8 +410,8 @@ Public Class Form1
         mnuUndo.Enabled = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanUndo
         mnuRedo.Enabled = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanRedo
         mnuCut.Enabled = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanCutSelection
-        mnuCopy.enabled = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanCopySelection
-        mnuPaste.enabled = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanPaste
+        mnuCopy.Enabled = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanCopySelection
+        mnuPaste.Enabled = DirectCast(tbTabs.SelectedTab.Controls(0), GeckoWebBrowser).CanPaste
     End Sub
     ''' <summary>
     ''' Refreshes the history window's grid if it is open, and rebuilds the History menu while it is
@@ -572,7 +572,7 @@ Public Class Form1
                     Me.Parent.Text = Me.Url.Host
                 End If
             Else
-                If Me Is Form1.tbTabs.SelectedTab.Controls(0) Then Form1.Text = Me.documenttitle + " - Waterwolf"
+                If Me Is Form1.tbTabs.SelectedTab.Controls(0) Then Form1.Text = Me.DocumentTitle + " - Waterwolf"
                 Me.Parent.Text = Me.DocumentTitle
             End If
         End Sub
